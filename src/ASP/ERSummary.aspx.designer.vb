@@ -8,6 +8,7 @@ Imports System.Web.UI.HtmlControls
 Namespace ASP
 Public Class emr_ersummary_aspx
     Inherits Global.ERSummary
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object
