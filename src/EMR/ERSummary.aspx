@@ -37,7 +37,7 @@
             <div class="TitleDisplay">ER Summary</div>
             <div id="divTools"><a href="#" id="lnkVisits">Previous visits</a></div>
             <div id="SummaryDiv">
-                <div>
+                <div style="background-color: #336; color: #fff;">
                     Date:<%-- the header's controls --%>
                 </div>
                 <%-- the visit list and the hidden fields --%>
