@@ -16,10 +16,12 @@ Public Class Site
     Public Shared ReadOnly LogFile As String = Path.Combine(SrcFolder, "App_Data", "ErrorLog.log")
     Public Shared ReadOnly ConnectionString As String = XDocument.Load(Path.Combine(SrcFolder, "web.config")).Root.Element("connectionStrings").Element("add").Attribute("connectionString").Value
     Public ReadOnly Client As HttpClient = SignedInClient()
+    Private Const RemoveTestRows As String = "DELETE FROM visits WHERE pt_no LIKE 'TP%'; DELETE FROM doctors WHERE DoCode LIKE 'TD%';
+        DELETE FROM doctor_settings WHERE DoCode LIKE 'TD%'; DELETE FROM hospitals WHERE mhcode LIKE 'TH%';"
 
     Public Sub New()
-        Execute("DELETE FROM visits WHERE pt_no LIKE 'TP%'; DELETE FROM doctors WHERE DoCode LIKE 'TD%'; DELETE FROM doctor_settings WHERE DoCode LIKE 'TD%';
-            INSERT IGNORE INTO hospitals VALUES ('TH1', 'Test Hospital'), ('TH2', 'Test Clinic');
+        Execute(RemoveTestRows & "
+            INSERT INTO hospitals VALUES ('TH1', 'Test Hospital'), ('TH2', 'Test Clinic');
             INSERT INTO doctors VALUES ('TD1', 'Dr.', 'Test One', 'Neurology'), ('TD2', 'Dr.', 'Test Two', NULL);
             INSERT INTO doctor_settings VALUES ('TD1', 'Consultant:');
             INSERT INTO visits VALUES (901, 1, 'TP1', 'TD1', '2026-11-02 10:00', 'TH1'), (902, 2, 'TP1', 'TD1', '2026-12-01 09:30', 'TH2'),
@@ -62,8 +64,7 @@ Public Class Site
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Execute("DELETE FROM visits WHERE pt_no LIKE 'TP%'; DELETE FROM doctors WHERE DoCode LIKE 'TD%';
-            DELETE FROM doctor_settings WHERE DoCode LIKE 'TD%'; DELETE FROM hospitals WHERE mhcode LIKE 'TH%';")
+        Execute(RemoveTestRows)
         Client.Dispose()
     End Sub
 End Class
