@@ -63,15 +63,15 @@ Partial Public Class ERSummary
                 For i As Integer = 0 To _dt.Rows.Count - 1
                     _strVisits = _strVisits + "<tr>"
                     _strVisits = _strVisits + "<td>" + classFun.GetDateString(_dt.Rows(i)("VISITDATE"), "dd/MM/yyyy") + " <input type='hidden' id='hdnVisitKey' value='" & _dt.Rows(i)("OPN_KEY") & "'/><input type='hidden' id='hdnVisitSlNo' value='" & _dt.Rows(i)("VisitSlNo") & "'/> </td>"
-                    _strVisits = _strVisits + "<td>" & _dt.Rows(i)("SalutAlieas") & " " & _dt.Rows(i)("DOCTOR") & ", " & _dt.Rows(i)("Speciality") & "<input type='hidden' id='hdnDocCode' value='" & _dt.Rows(i)("DoCode") & "' > </td>"
+                    _strVisits = _strVisits + "<td>" & HttpUtility.HtmlEncode(_dt.Rows(i)("SalutAlieas")) & " " & HttpUtility.HtmlEncode(_dt.Rows(i)("DOCTOR")) & ", " & HttpUtility.HtmlEncode(_dt.Rows(i)("Speciality")) & "<input type='hidden' id='hdnDocCode' value='" & _dt.Rows(i)("DoCode") & "' > </td>"
                     If Request("OPIP") = "IP" Then
                         If dtHosp.Rows.Count > 1 Then
                             If Not IsDBNull(_dt.Rows(i)("MHC_DESC")) Then
-                                _strVisits = _strVisits + "<td title='Hospital/Clinic'>" & _dt.Rows(i)("MHC_DESC") & " <input type='hidden' id='hdnHoCode' value='" & _dt.Rows(i)("opc_mhcode") & "'/> </td>"
+                                _strVisits = _strVisits + "<td title='Hospital/Clinic'>" & HttpUtility.HtmlEncode(_dt.Rows(i)("MHC_DESC")) & " <input type='hidden' id='hdnHoCode' value='" & _dt.Rows(i)("opc_mhcode") & "'/> </td>"
                             End If
                         End If
                     ElseIf Not IsDBNull(_dt.Rows(i)("MHC_DESC")) Then
-                        _strVisits = _strVisits + "<td title='Hospital/Clinic'>" & _dt.Rows(i)("MHC_DESC") & " <input type='hidden' id='hdnHoCode' value='" & _dt.Rows(i)("opc_mhcode") & "'/> </td>"
+                        _strVisits = _strVisits + "<td title='Hospital/Clinic'>" & HttpUtility.HtmlEncode(_dt.Rows(i)("MHC_DESC")) & " <input type='hidden' id='hdnHoCode' value='" & _dt.Rows(i)("opc_mhcode") & "'/> </td>"
                     End If
 
                     _strVisits = _strVisits + "</tr>"

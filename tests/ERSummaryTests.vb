@@ -23,13 +23,13 @@ Public Class ERSummaryTests
 
         Assert.Equal("01/12/2026", Site.Text(html, "spnDate"))
         Assert.Equal("Consultant:", Site.Text(html, "spnDocCaption"))
-        Assert.Equal("Dr. Test One, Neurology", Site.Text(html, "spnDoctor"))
-        Assert.Equal("Test Clinic", Site.Text(html, "SpnHospital"))
+        Assert.Equal("Dr. Test One, Brain &amp; Spine", Site.Text(html, "spnDoctor"))
+        Assert.Equal("Test Clinic &amp; Lab", Site.Text(html, "SpnHospital"))
         Dim rows() As String = Site.Rows(html)
         Assert.Equal(2, rows.Length)
         Assert.Contains("01/12/2026 <input type='hidden' id='hdnVisitKey' value='902'/><input type='hidden' id='hdnVisitSlNo' value='2'/>", rows(0))
-        Assert.Contains("<td>Dr. Test One, Neurology<input type='hidden' id='hdnDocCode' value='TD1' >", rows(0))
-        Assert.Contains("<td title='Hospital/Clinic'>Test Clinic <input type='hidden' id='hdnHoCode' value='TH2'/>", rows(0))
+        Assert.Contains("<td>Dr. Test One, Brain &amp; Spine<input type='hidden' id='hdnDocCode' value='TD1' >", rows(0))
+        Assert.Contains("<td title='Hospital/Clinic'>Test Clinic &amp; Lab <input type='hidden' id='hdnHoCode' value='TH2'/>", rows(0))
         Assert.Contains("02/11/2026", rows(1))
         Assert.Contains("id=""hidTreatmentFDate"" type=""hidden"" value=""02/11/2026""", html)
         Assert.Contains("id=""hidTreatmentTDate"" type=""hidden"" value=""01/12/2026""", html)
@@ -51,7 +51,7 @@ Public Class ERSummaryTests
 
     <Fact>
     Public Sub Page_ShowsTheHospitalByTheNumberOfHospitalsAndOPIP()
-        Assert.Contains("Test Clinic <input type='hidden' id='hdnHoCode'", Site.Rows(host.Page("pt_no=TP1&DoCode=TD1&OPIP=IP"))(0))
+        Assert.Contains("Test Clinic &amp; Lab <input type='hidden' id='hdnHoCode'", Site.Rows(host.Page("pt_no=TP1&DoCode=TD1&OPIP=IP"))(0))
 
         Dim saved As New DataTable
         Using reader As New MySqlConnector.MySqlDataAdapter("SELECT mhcode, MHC_DESC FROM hospitals WHERE mhcode <> 'TH2'", Site.ConnectionString)
@@ -63,7 +63,7 @@ Public Class ERSummaryTests
             Assert.Equal("", Site.Text(ip, "SpnHospital"))
             Assert.Equal("Hospital/Clinic:", Site.Text(ip, "SpnHospitalHead"))
             Assert.DoesNotContain("Hospital/Clinic'", Site.Rows(ip)(0))
-            Assert.Contains("Test Clinic <input type='hidden' id='hdnHoCode'", Site.Rows(host.Page("pt_no=TP1&DoCode=TD1&OPIP=OP"))(0))
+            Assert.Contains("Test Clinic &amp; Lab <input type='hidden' id='hdnHoCode'", Site.Rows(host.Page("pt_no=TP1&DoCode=TD1&OPIP=OP"))(0))
         Finally
             For Each row As DataRow In saved.Rows
                 Site.Execute("INSERT INTO hospitals VALUES (@p0, @p1)", row(0), row(1))
@@ -91,7 +91,7 @@ Public Class ERSummaryTests
 
             response = client.GetAsync(Site.BaseUrl & response.Headers.Location.OriginalString & "&UserName=tester").Result
             Assert.Equal(url, Site.BaseUrl & response.Headers.Location.OriginalString)
-            Assert.Equal("Dr. Test One, Neurology", Site.Text(client.GetStringAsync(url).Result, "spnDoctor"))
+            Assert.Equal("Dr. Test One, Brain &amp; Spine", Site.Text(client.GetStringAsync(url).Result, "spnDoctor"))
         End Using
     End Sub
 

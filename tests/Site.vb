@@ -21,8 +21,8 @@ Public Class Site
 
     Public Sub New()
         Execute(RemoveTestRows & "
-            INSERT INTO hospitals VALUES ('TH1', 'Test Hospital'), ('TH2', 'Test Clinic');
-            INSERT INTO doctors VALUES ('TD1', 'Dr.', 'Test One', 'Neurology'), ('TD2', 'Dr.', 'Test Two', NULL);
+            INSERT INTO hospitals VALUES ('TH1', 'Test Hospital'), ('TH2', 'Test Clinic & Lab');
+            INSERT INTO doctors VALUES ('TD1', 'Dr.', 'Test One', 'Brain & Spine'), ('TD2', 'Dr.', 'Test Two', NULL);
             INSERT INTO doctor_settings VALUES ('TD1', 'Consultant:');
             INSERT INTO visits VALUES (901, 1, 'TP1', 'TD1', '2026-11-02 10:00', 'TH1'), (902, 2, 'TP1', 'TD1', '2026-12-01 09:30', 'TH2'),
                 (903, 1, 'TP1', 'TD2', '2026-12-05 08:00', NULL), (904, 1, 'TP2', 'TD1', '2026-12-07 11:00', 'TH1'),
