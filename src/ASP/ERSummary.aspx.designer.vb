@@ -48,8 +48,7 @@ Public Class emr_ersummary_aspx
         Dim ctrl As New HtmlGenericControl("span")
         Me.spnDocCaption = ctrl
         ctrl.ID = "spnDocCaption"
-        Dim parser As IParserAccessor = CType(ctrl, IParserAccessor)
-        parser.AddParsedSubObject(New LiteralControl("Doctor :"))
+        CType(ctrl, IParserAccessor).AddParsedSubObject(New LiteralControl("Doctor :"))
         Return ctrl
     End Function
 
@@ -68,8 +67,7 @@ Public Class emr_ersummary_aspx
         Me.SpnHospitalHead = ctrl
         ctrl.ID = "SpnHospitalHead"
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "font-size: 12px;")
-        Dim parser As IParserAccessor = CType(ctrl, IParserAccessor)
-        parser.AddParsedSubObject(New LiteralControl("Hospital/Clinic:"))
+        CType(ctrl, IParserAccessor).AddParsedSubObject(New LiteralControl("Hospital/Clinic:"))
         Return ctrl
     End Function
 
@@ -89,8 +87,7 @@ Public Class emr_ersummary_aspx
         ctrl.ID = "divViewVisitDates"
         CType(ctrl, IAttributeAccessor).SetAttribute("class", "LGShadow LGBorder")
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "overflow-y: scroll;")
-        Dim parser As IParserAccessor = CType(ctrl, IParserAccessor)
-        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
+        CType(ctrl, IParserAccessor).AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
         Return ctrl
     End Function
 
@@ -163,8 +160,7 @@ Public Class emr_ersummary_aspx
         Me.divTreatmentPacs = ctrl
         ctrl.ID = "divTreatmentPacs"
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "float: right;")
-        Dim parser As IParserAccessor = CType(ctrl, IParserAccessor)
-        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
+        CType(ctrl, IParserAccessor).AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
         Return ctrl
     End Function
 
@@ -173,8 +169,7 @@ Public Class emr_ersummary_aspx
         Dim ctrl As New HtmlGenericControl("div")
         Me.divAllergy = ctrl
         ctrl.ID = "divAllergy"
-        Dim parser As IParserAccessor = CType(ctrl, IParserAccessor)
-        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
+        CType(ctrl, IParserAccessor).AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
         Return ctrl
     End Function
 
@@ -190,39 +185,23 @@ Public Class emr_ersummary_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Sub __BuildControlTree(ByVal __ctrl As emr_ersummary_aspx)
         Me.InitializeCulture()
-        Dim dateControl As HtmlGenericControl = Me.__BuildControlspnDate()
-        Dim parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        parser.AddParsedSubObject(dateControl)
-        Dim docCaptionControl As HtmlGenericControl = Me.__BuildControlspnDocCaption()
-        parser.AddParsedSubObject(docCaptionControl)
-        Dim doctorControl As HtmlGenericControl = Me.__BuildControlspnDoctor()
-        parser.AddParsedSubObject(doctorControl)
-        Dim hospitalHeadControl As HtmlGenericControl = Me.__BuildControlSpnHospitalHead()
-        parser.AddParsedSubObject(hospitalHeadControl)
-        Dim hospitalControl As HtmlGenericControl = Me.__BuildControlSpnHospital()
-        parser.AddParsedSubObject(hospitalControl)
-        Dim visitDatesControl As HtmlGenericControl = Me.__BuildControldivViewVisitDates()
-        parser.AddParsedSubObject(visitDatesControl)
-        Dim treatmentFromControl As HtmlInputHidden = Me.__BuildControlhidTreatmentFDate()
-        parser.AddParsedSubObject(treatmentFromControl)
-        Dim treatmentToControl As HtmlInputHidden = Me.__BuildControlhidTreatmentTDate()
-        parser.AddParsedSubObject(treatmentToControl)
-        Dim opnKeyControl As HtmlInputHidden = Me.__BuildControlhidOpnKey()
-        parser.AddParsedSubObject(opnKeyControl)
-        Dim visitSlNoControl As HtmlInputHidden = Me.__BuildControlhidVisitSlNo()
-        parser.AddParsedSubObject(visitSlNoControl)
-        Dim mhCodeControl As HtmlInputHidden = Me.__BuildControlhidmhcode()
-        parser.AddParsedSubObject(mhCodeControl)
-        Dim printRightsControl As HtmlInputHidden = Me.__BuildControlhdnPrintRights()
-        parser.AddParsedSubObject(printRightsControl)
-        Dim multiVitalsControl As HtmlInputHidden = Me.__BuildControlhdnMultiVitals()
-        parser.AddParsedSubObject(multiVitalsControl)
-        Dim treatmentPacsControl As HtmlGenericControl = Me.__BuildControldivTreatmentPacs()
-        parser.AddParsedSubObject(treatmentPacsControl)
-        Dim allergyControl As HtmlGenericControl = Me.__BuildControldivAllergy()
-        parser.AddParsedSubObject(allergyControl)
-        Dim docSelEnableControl As HtmlInputHidden = Me.__BuildControlhdnDocSelEnable()
-        parser.AddParsedSubObject(docSelEnableControl)
+        Dim parser As IParserAccessor = __ctrl
+        parser.AddParsedSubObject(Me.__BuildControlspnDate())
+        parser.AddParsedSubObject(Me.__BuildControlspnDocCaption())
+        parser.AddParsedSubObject(Me.__BuildControlspnDoctor())
+        parser.AddParsedSubObject(Me.__BuildControlSpnHospitalHead())
+        parser.AddParsedSubObject(Me.__BuildControlSpnHospital())
+        parser.AddParsedSubObject(Me.__BuildControldivViewVisitDates())
+        parser.AddParsedSubObject(Me.__BuildControlhidTreatmentFDate())
+        parser.AddParsedSubObject(Me.__BuildControlhidTreatmentTDate())
+        parser.AddParsedSubObject(Me.__BuildControlhidOpnKey())
+        parser.AddParsedSubObject(Me.__BuildControlhidVisitSlNo())
+        parser.AddParsedSubObject(Me.__BuildControlhidmhcode())
+        parser.AddParsedSubObject(Me.__BuildControlhdnPrintRights())
+        parser.AddParsedSubObject(Me.__BuildControlhdnMultiVitals())
+        parser.AddParsedSubObject(Me.__BuildControldivTreatmentPacs())
+        parser.AddParsedSubObject(Me.__BuildControldivAllergy())
+        parser.AddParsedSubObject(Me.__BuildControlhdnDocSelEnable())
         __ctrl.SetRenderMethodDelegate(New RenderMethod(AddressOf Me.__Render__control1))
     End Sub
 
